@@ -13,7 +13,15 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.PruebaExcel._9.Form2
+            ' The first argument, Form1 or Form3, opens that form instead of Form2.
+            Select Case If(Me.CommandLineArgs.Count > 0, Me.CommandLineArgs(0), "")
+                Case "Form1"
+                    Me.MainForm = Global.PruebaExcel._9.Form1
+                Case "Form3"
+                    Me.MainForm = Global.PruebaExcel._9.Form3
+                Case Else
+                    Me.MainForm = Global.PruebaExcel._9.Form2
+            End Select
         End Sub
     End Class
 End Namespace
