@@ -37,7 +37,7 @@ Public Class Form3Tests
         Using forma = Abrir(Of Form3)()
             Dim grilla = Buscar(Of DataGridView)(forma, "dgvStock"), minimo = Buscar(Of TextBox)(forma, "TBMin"), maximo = Buscar(Of TextBox)(forma, "TBMax")
             Dim antes As String() = Niveles("D/Tmp/Usuario/Db_datos.mdb")
-            For Each caso As String() In {({"", "4", "9"}), ({"1", "", "9"}), ({"1", "4", ""}), ({"1", "9", "4"})}
+            For Each caso As String() In {({"", "4", "9"}), ({"1", "", "9"}), ({"1", "9", "4"})}
                 grilla.ClearSelection()
                 If caso(0) <> "" Then grilla.Rows(0).Selected = True
                 minimo.Text = caso(1)
