@@ -1,5 +1,3 @@
-Imports System.Linq
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Opens the program's forms on a new copy of the sample data of stubs/, as the README's start does
