@@ -36,16 +36,17 @@ Public Class Form3Tests
     Sub MemorizarNoEscribeNadaSinSeleccionOConNivelesNoValidos()
         Using forma = Abrir(Of Form3)()
             Dim grilla = Buscar(Of DataGridView)(forma, "dgvStock"), minimo = Buscar(Of TextBox)(forma, "TBMin"), maximo = Buscar(Of TextBox)(forma, "TBMax")
+            Dim actualizadas = Buscar(Of TextBox)(forma, "TBActualizadas"), agregadas = Buscar(Of TextBox)(forma, "TBAgregadas")
             Dim antes As String() = Niveles("D/Tmp/Usuario/Db_datos.mdb")
             For Each caso As String() In {({"", "4", "9"}), ({"1", "", "9"}), ({"1", "9", "4"})}
                 grilla.ClearSelection()
                 If caso(0) <> "" Then grilla.Rows(0).Selected = True
                 minimo.Text = caso(1)
                 maximo.Text = caso(2)
-                Buscar(Of TextBox)(forma, "TBActualizadas").Text = "x"
-                Buscar(Of TextBox)(forma, "TBAgregadas").Text = "x"
+                actualizadas.Text = "x"
+                agregadas.Text = "x"
                 Buscar(Of Button)(forma, "BMemorizar").PerformClick()
-                Assert.Equal("0/0", Buscar(Of TextBox)(forma, "TBActualizadas").Text & "/" & Buscar(Of TextBox)(forma, "TBAgregadas").Text)
+                Assert.Equal("0/0", actualizadas.Text & "/" & agregadas.Text)
             Next
             Assert.Equal(antes, Niveles("D/Tmp/Usuario/Db_datos.mdb"))
         End Using
