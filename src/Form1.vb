@@ -69,13 +69,12 @@ Public Class Form1
                     dtEnStock.Rows.Add(enStock("laboratorio_producto"), enStock("stock_actual"), rowMinMax("cant_min"), rowMinMax("cant_max"))
                 End If
 
-                ' This is set only once a min/max code is found in stock.
-                dgvResultados.DataSource = dtEnStock
-
-
             End If
 
         Next
+
+        ' Set even when no min/max code is found in stock, so the Codigo column exists for Sort.
+        dgvResultados.DataSource = dtEnStock
 
         ' The results grid is hidden but is still read below to decide each stock row's colours.
         dgvResultados.Hide()

@@ -42,4 +42,12 @@ Friend Module Muestra
         End Using
         Return lista.ToArray()
     End Function
+
+    ' Changes a database under the current folder as another user of it would.
+    Sub Ejecutar(baseDeDatos As String, sql As String)
+        Using conexion As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & baseDeDatos), comando As New Mono.Data.Sqlite.SqliteCommand(sql, conexion)
+            conexion.Open()
+            comando.ExecuteNonQuery()
+        End Using
+    End Sub
 End Module
