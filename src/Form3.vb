@@ -39,8 +39,9 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Colours yellow each grid row whose laboratorio_producto matches a cod_gen in tb_minmax. It
-    ''' compares every grid row against every database row and stops at the first match.
+    ''' Colours yellow each grid row whose laboratorio_producto matches a cod_gen in tb_minmax, and
+    ''' clears the colour of the others. It compares every grid row against every database row and
+    ''' stops at the first match.
     ''' </summary>
     Private Sub ColorearLianeasQueExistanEnDB()
         Dim cod_gen As Integer
@@ -53,6 +54,7 @@ Public Class Form3
         dtMDB.TableName = "tb_minmax"
         For i = 0 To dgvStock.Rows.Count - 1
             cod_gen = dgvStock.Item("laboratorio_producto", i).Value
+            dgvStock.Rows(i).DefaultCellStyle.BackColor = Color.Empty
 
             For jj = 0 To dtMDB.Rows.Count - 1
                 If cod_gen = dtMDB.Rows(jj)("cod_gen") Then
@@ -76,15 +78,15 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Writes nothing and shows zero counts when no rows are selected, Min or Max is empty, or Min
-    ''' is greater than Max. Min equal to Max is accepted.
+    ''' Writes nothing and shows zero counts when no rows are selected, Min or Max is not a number
+    ''' (empty included), or Min is greater than Max. Min equal to Max is accepted.
     ''' </summary>
     Private Sub BMemorizar_Click(sender As Object, e As EventArgs) Handles BMemorizar.Click
         If TBCantidadLineas.Text = String.Empty OrElse CDbl(TBCantidadLineas.Text) < 1 Then
             MostrarCantidadLineasTratadas(0, 0)
             Exit Sub
         End If
-        If TBMin.Text = String.Empty Or TBMax.Text = String.Empty Then
+        If Not IsNumeric(TBMin.Text) Or Not IsNumeric(TBMax.Text) Then
             MostrarCantidadLineasTratadas(0, 0)
             Exit Sub
         End If

@@ -29,6 +29,10 @@ Public Class Form3Tests
             Assert.Equal("1", Buscar(Of TextBox)(forma, "TBAgregadas").Text)
             Assert.Equal({"101 Aspirina 4 9", "103 Paracetamol 10 30", "104 Amoxicilina 4 9", "105 Omeprazol 2 8"}, Niveles("D/Tmp/Usuario/Db_datos.mdb"))
             Assert.Equal("104:Yellow/0", Filas(grilla)(0))
+            ' A code that another user took out of the base loses its yellow when the grid is painted again.
+            Ejecutar("D/Tmp/Usuario/Db_datos.mdb", "delete from tb_minmax where cod_gen = 103")
+            Buscar(Of Button)(forma, "BMemorizar").PerformClick()
+            Assert.Equal({"104:Yellow/0", "101:Yellow/0", "102:0/0", "103:0/0"}, Filas(grilla))
         End Using
     End Sub
 
@@ -38,7 +42,7 @@ Public Class Form3Tests
             Dim grilla = Buscar(Of DataGridView)(forma, "dgvStock"), minimo = Buscar(Of TextBox)(forma, "TBMin"), maximo = Buscar(Of TextBox)(forma, "TBMax")
             Dim actualizadas = Buscar(Of TextBox)(forma, "TBActualizadas"), agregadas = Buscar(Of TextBox)(forma, "TBAgregadas")
             Dim antes As String() = Niveles("D/Tmp/Usuario/Db_datos.mdb")
-            For Each caso As String() In {({"", "4", "9"}), ({"1", "", "9"}), ({"1", "9", "4"})}
+            For Each caso As String() In {({"", "4", "9"}), ({"1", "", "9"}), ({"1", "9", "4"}), ({"1", "4", "nueve"})}
                 grilla.ClearSelection()
                 If caso(0) <> "" Then grilla.Rows(0).Selected = True
                 minimo.Text = caso(1)
