@@ -10,7 +10,7 @@ Public Class Form3
     Private Sub Form3_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ods.Dispose()
     End Sub
-    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         dgvStock.AllowUserToAddRows = False
         dgvStock.MultiSelect = True
