@@ -16,7 +16,7 @@ Public Class Form3
         dgvStock.MultiSelect = True
         dgvStock.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         CargarStock()
-        ColorearLianeasQueExistanEnDB()
+        ColorearLineasQueExistanEnDB()
         ' Starts with no rows selected, so the selection count begins at zero.
         dgvStock.ClearSelection()
         MostrarCantidadLineasTratadas(0, 0)
@@ -43,7 +43,7 @@ Public Class Form3
     ''' clears the colour of the others. It compares every grid row against every database row and
     ''' stops at the first match.
     ''' </summary>
-    Private Sub ColorearLianeasQueExistanEnDB()
+    Private Sub ColorearLineasQueExistanEnDB()
         Dim cod_gen As Integer
         cnnMDB = New OleDbConnection(connectionStringAccess)
 
@@ -148,7 +148,7 @@ Public Class Form3
         cnnMDB.Close()
         mycommand.Dispose()
         ' Recolours the grid so rows that were just inserted turn yellow too.
-        ColorearLianeasQueExistanEnDB()
+        ColorearLineasQueExistanEnDB()
 
     End Sub
 
@@ -162,6 +162,6 @@ Public Class Form3
     ''' products and must be applied again.
     ''' </summary>
     Private Sub dgvStock_Sorted(sender As Object, e As EventArgs) Handles dgvStock.Sorted
-        ColorearLianeasQueExistanEnDB()
+        ColorearLineasQueExistanEnDB()
     End Sub
 End Class
