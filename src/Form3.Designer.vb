@@ -31,7 +31,7 @@ Partial Class Form3
         Me.TBMax = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Labels = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.BMemorizar = New System.Windows.Forms.Button()
@@ -116,14 +116,14 @@ Partial Class Form3
         Me.Label3.TabIndex = 3
         Me.Label3.Text = "Cantidad Lineas actualizadas"
         '
-        'Labels
+        'Label4
         '
-        Me.Labels.AutoSize = True
-        Me.Labels.Location = New System.Drawing.Point(5, 48)
-        Me.Labels.Name = "Labels"
-        Me.Labels.Size = New System.Drawing.Size(136, 13)
-        Me.Labels.TabIndex = 3
-        Me.Labels.Text = "Cantidad Lineas agregadas" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(5, 48)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(136, 13)
+        Me.Label4.TabIndex = 3
+        Me.Label4.Text = "Cantidad Lineas agregadas" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
         '
         'Label5
         '
@@ -179,7 +179,7 @@ Partial Class Form3
         '
         Me.GroupBox3.Controls.Add(Me.TBActualizadas)
         Me.GroupBox3.Controls.Add(Me.Label3)
-        Me.GroupBox3.Controls.Add(Me.Labels)
+        Me.GroupBox3.Controls.Add(Me.Label4)
         Me.GroupBox3.Controls.Add(Me.TBAgregadas)
         Me.GroupBox3.Location = New System.Drawing.Point(552, 249)
         Me.GroupBox3.Name = "GroupBox3"
@@ -220,7 +220,7 @@ Partial Class Form3
     Friend WithEvents TBMax As TextBox
     Friend WithEvents Label2 As Label
     Friend WithEvents Label3 As Label
-    Friend WithEvents Labels As Label
+    Friend WithEvents Label4 As Label
     Friend WithEvents Label5 As Label
     Friend WithEvents Label6 As Label
     Friend WithEvents BMemorizar As Button
