@@ -96,8 +96,7 @@ Public Class Form3
         End If
         Dim lActualizadas As Integer = 0
         Dim lAgregadas As Integer = 0
-        Dim mycommand As New OleDbCommand()
-        Dim strSQL As String
+        Dim mycommand As OleDbCommand
 
         cnnMDB = New OleDbConnection(connectionStringAccess)
         cnnMDB.Open()
@@ -126,7 +125,7 @@ Public Class Form3
                     mycommand.CommandText = "INSERT INTO tb_minmax (cod_gen, item, cant_min, cant_max) VALUES (?, ?, ?, ?)"
                     mycommand.Parameters.Clear()
                     mycommand.Parameters.AddWithValue("@cod_gen", cod_gen.ToString)
-                    mycommand.Parameters.AddWithValue("@item", CStr(dgvStock.Item("nombre_medicamento", Indice).Value & ""))
+                    mycommand.Parameters.AddWithValue("@item", dgvStock.Item("nombre_medicamento", Indice).Value & "")
                     mycommand.Parameters.AddWithValue("@cant_min", TBMin.Text)
                     mycommand.Parameters.AddWithValue("@cant_max", TBMax.Text)
                 Else
